@@ -28,14 +28,14 @@ Public Class Form1
     Private Sub Search()
 
         ' Inputs stay disabled until the parse finishes and are re-enabled at the end of Search.
-        UltraButton1.Enabled = False
-        txtKeyword.Enabled = False
+        Invoke(Sub() UltraButton1.Enabled = False)
+        Invoke(Sub() txtKeyword.Enabled = False)
 
         ' The card's tournament list is cleared too, so it does not show a player from the
         ' previous result set.
-        My.Forms.Karteikarte.ListView1.Items.Clear()
-        ListView1.Items.Clear()
-        txtDescription.Text = ""
+        Invoke(Sub() My.Forms.Karteikarte.ListView1.Items.Clear())
+        Invoke(Sub() ListView1.Items.Clear())
+        Invoke(Sub() txtDescription.Text = "")
 
         Dim IntBegin As Integer
         Dim IntEnd As Integer
@@ -65,7 +65,7 @@ Public Class Form1
         Dim Teile2() As Object
         Dim Teile3() As Object
 
-        Suchbegriff = txtKeyword.Text
+        Suchbegriff = Invoke(Function() txtKeyword.Text)
         Suchworte = BlanksReplacer.ReplaceBlanks(Suchbegriff.ToString)
         Seite = GetSource.GetHTMLPage("http://www.schachbund.de/dwz/db/spieler.html?name=" & Suchworte.ToString & "&x=0&y=0", False, "", 0, "", "", "")
         s_Neu = New Collection
@@ -85,7 +85,7 @@ Public Class Form1
         s_VereinLinks.Clear()
         ' Link must be reset together with ListView1 so both start at the same position, because
         ' ListView1_Click maps rows to it by index.
-        Link.Clear()
+        Invoke(Sub() Link.Clear())
 
         ' The overload notice does not stop processing; parsing continues on the same page.
         If Seite Like "*Die Datenbank ist &uuml;berlastet.*" Then
@@ -101,7 +101,7 @@ Public Class Form1
 
         If Not IntBegin = 0 Then
             If IntLen < 0 Then
-                txtDescription.Text = "No description available"
+                Invoke(Sub() txtDescription.Text = "No description available")
             Else
                 ' InStr is 1-based and Substring 0-based, so passing IntBegin skips one character.
                 ' A match at InStr position 101 starts the slice at index 101, which is the "p"
@@ -114,7 +114,7 @@ Public Class Form1
                 tag = Replace(tag, "  <td colspan=" & Chr(34) & "7" & Chr(34) & " class=" & Chr(34) & "dwz_tabfuss" & Chr(34) & ">", "")
                 tag = Replace(tag, "  <br>Es werden maximal 1", "")
                 tag = tag.Trim
-                txtDescription.Text = tag
+                Invoke(Sub() txtDescription.Text = tag)
                 Liste = tag.Split("$")
                 i = 0
 
@@ -203,10 +203,10 @@ Public Class Form1
                             Eintrag1.SubItems.Add(Teile2(6))
                             Eintrag1.SubItems.Add(Teile(1))
 
-                            ListView1.Items.Add(Eintrag1)
+                            Invoke(Sub() ListView1.Items.Add(Eintrag1))
 
                             ' Added in both branches so Link stays in step with ListView1 rows.
-                            Link.Add(Teile3(0),)
+                            Invoke(Sub() Link.Add(Teile3(0),))
 
                         Else
                             Dim Eintrag1 As New ListViewItem(CStr(Teile3(1)))
@@ -216,9 +216,9 @@ Public Class Form1
                             Eintrag1.SubItems.Add(Teile2(6))
                             Eintrag1.SubItems.Add(Teile(1))
 
-                            ListView1.Items.Add(Eintrag1)
+                            Invoke(Sub() ListView1.Items.Add(Eintrag1))
 
-                            Link.Add(Teile3(0),)
+                            Invoke(Sub() Link.Add(Teile3(0),))
 
                         End If
 
@@ -229,14 +229,13 @@ Public Class Form1
             End If
         End If
 
-        UltraButton1.Enabled = True
-        txtKeyword.Enabled = True
+        Invoke(Sub() UltraButton1.Enabled = True)
+        Invoke(Sub() txtKeyword.Enabled = True)
 
     End Sub
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Search runs on its own thread and writes to controls directly. With this check off,
-        ' WinForms does not throw for those cross-thread calls.
+        ' Search runs on its own thread and reaches the controls through Invoke, on this thread.
         System.Windows.Forms.Control.CheckForIllegalCrossThreadCalls = False
     End Sub
 
@@ -328,9 +327,9 @@ Public Class Form1
 
                         ' A second club link in part 14 shifts every later value by six parts: ELO
                         ' moves from 14 to 20, games 16 to 22, title 18 to 24, ID 22 to 28,
-                        ' country 24 to 30. With 13 or fewer parts neither branch runs, and ZPS,
+                        ' country 24 to 30. With 14 or fewer parts neither branch runs, and ZPS,
                         ' status, ratings and the text box stay unfilled.
-                        If Teile.Length > 13 Then
+                        If Teile.Length > 14 Then
                             If Teile(14).ToString Like "*verein.html?zps=*" Then
                                 Teile(14) = Replace(Teile(14), Chr(34) & ">", "@")
                                 Teile11 = Teile(14).ToString.Split("@")
@@ -358,9 +357,9 @@ Public Class Form1
 
                                 'ELO, Partien, Titel, ID, Land
 
-                                iv = 20
+                                iv = 31
 
-                                ' Fewer than 20 parts means the rating fields after the second
+                                ' Fewer than 31 parts means the rating fields after the second
                                 ' club are absent, so dashes are shown.
                                 If iv > Teile.Length Then
                                     My.Forms.Karteikarte.lblELO.Text = "-"
@@ -420,7 +419,7 @@ Public Class Form1
 
                                 My.Forms.Karteikarte.TextBox1.Text = Liste(1)
 
-                                iii = 14
+                                iii = 25
 
                                 If iii > Teile.Length Then
                                     My.Forms.Karteikarte.lblELO.Text = "-"
@@ -636,9 +635,11 @@ Public Class Form1
     Private Sub UltraButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UltraButton1.Click
 
         ' A new thread for each search keeps the form responsive during the download.
-        Thread = New System.Threading.Thread(AddressOf Search)
-        Thread.Name = "SearchThread"
-        Thread.Start()
+        If Thread Is Nothing OrElse Not Thread.IsAlive Then
+            Thread = New System.Threading.Thread(AddressOf Search)
+            Thread.Name = "SearchThread"
+            Thread.Start()
+        End If
 
     End Sub
 
@@ -646,8 +647,8 @@ Public Class Form1
 
     Private Sub txtKeyword_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtKeyword.KeyPress
         Dim KeyAscii As Integer = Asc(e.KeyChar)
-        ' 13 is the Enter key, which starts the same search as the button.
-        If KeyAscii = 13 Then
+        ' 13 is the Enter key, which starts the same search as the button unless one still runs.
+        If KeyAscii = 13 AndAlso (Thread Is Nothing OrElse Not Thread.IsAlive) Then
 
             Thread = New System.Threading.Thread(AddressOf Search)
             Thread.Name = "SearchThread"

@@ -25,11 +25,13 @@ Module getsource
             webReq.Method = "GET"
             ' Timeout is in milliseconds, so GetResponse throws after twenty seconds.
             webReq.Timeout = 20000
-            Dim webresp As WebResponse = webReq.GetResponse()
-            Dim sr As New StreamReader(webresp.GetResponseStream, System.Text.Encoding.UTF7)
-            Dim TextPage As String = sr.ReadToEnd()
-            sr.Close()
-            Return TextPage
+            Using webresp As WebResponse = webReq.GetResponse()
+                Using sr As New StreamReader(webresp.GetResponseStream, System.Text.Encoding.UTF8)
+                    Dim TextPage As String = sr.ReadToEnd()
+                    sr.Close()
+                    Return TextPage
+                End Using
+            End Using
         Catch ex As Exception
             ' Any failure, including a timeout, bad URL or proxy error, returns the literal text
             ' "False", which callers must test for.

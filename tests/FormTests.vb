@@ -19,13 +19,13 @@ Public Class FormTests
         Net.WebRequest.DefaultWebProxy = Proxy
         Dim Form = TellaBex.My.MyProject.Forms.Form1
         Form.txtKeyword.Text = Name
+        Form.Show()
         Run(Form, "Search")
         Return Form
     End Function
 
-    Shared Function Card(Row As Integer) As Karteikarte
-        Dim Form = Search("Meier")
-        Form.Show()
+    Shared Function Card(Name As String, Row As Integer) As Karteikarte
+        Dim Form = Search(Name)
         Form.ListView1.Items(Row).Selected = True
         Run(Form, "ListView1_Click", Form, EventArgs.Empty)
         Return TellaBex.My.MyProject.Forms.Karteikarte
@@ -54,6 +54,7 @@ Public Class FormTests
     Sub UnreachableHostLeavesListEmptyAndInputsEnabled()
         Net.WebRequest.DefaultWebProxy = New Net.WebProxy("127.0.0.1", 9)
         Dim Form = TellaBex.My.MyProject.Forms.Form1
+        Form.Show()
         Run(Form, "Search")
         Assert.Empty(Form.ListView1.Items)
         Assert.True(Form.UltraButton1.Enabled And Form.txtKeyword.Enabled)
@@ -61,12 +62,12 @@ Public Class FormTests
 
     <Fact>
     Sub CardShowsPlayerTournamentsAndChart()
-        Dim Kartei = Card(0)
+        Dim Kartei = Card("Meier", 0)
         Assert.Equal({"Meier, Hans", "SK München 1880", "C0101-012", "passiv", "1910", "120", "-", "4611234", "GER"},
                      {Kartei.lblName.Text, Kartei.lblVereine.Text, Kartei.lblZPS.Text, Kartei.lblStatus.Text, Kartei.lblELO.Text,
                       Kartei.lblPartien.Text, Kartei.lblTitel.Text, Kartei.lblID.Text, Kartei.lblLand.Text})
         Assert.Equal(3, Kartei.ListView1.Items.Count)
-        Assert.Equal("Open Bad Homburg 2009", Kartei.ListView1.Items(1).SubItems(2).Text)
+        Assert.Equal("Open Bad Kösen 2009", Kartei.ListView1.Items(1).SubItems(2).Text)
         Assert.Equal(3, Kartei.Chart1.Series("DWZ").Points.Count)
         Assert.Equal(2, Kartei.Chart1.Series("Leistung").Points.Count)
         Assert.Equal("http://ratings.fide.com/card.php?code=4611234", Kartei.PictureBox1.ImageLocation)
@@ -74,10 +75,21 @@ Public Class FormTests
 
     <Fact>
     Sub SecondClubShiftsTheLaterValues()
-        Dim Kartei = Card(1)
+        Dim Kartei = Card("Meier", 1)
         Assert.Equal("SK München 1880" & vbCrLf & "SV Würzburg", Kartei.lblVereine.Text)
         Assert.Equal({"C0101-034", "1780", "64", "WFM", "4622345", "GER"},
                      {Kartei.lblZPS.Text, Kartei.lblELO.Text, Kartei.lblPartien.Text, Kartei.lblTitel.Text, Kartei.lblID.Text, Kartei.lblLand.Text})
         Assert.Equal(2, Kartei.Chart1.Series("Leistung").Points.Count)
+    End Sub
+
+    <Fact>
+    Sub CardWithoutInternationalRowsShowsDashesAndTournaments()
+        ' One club, then two clubs.
+        For Row = 0 To 1
+            Dim Kartei = Card("Krause", Row)
+            Assert.Equal({"-", "-"}, {Kartei.lblELO.Text, Kartei.lblLand.Text})
+            Assert.Equal("Anfängerturnier 2011", Kartei.ListView1.Items(0).SubItems(2).Text)
+            Assert.Equal(1, Kartei.Chart1.Series("DWZ").Points.Count)
+        Next
     End Sub
 End Class

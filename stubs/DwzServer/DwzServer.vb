@@ -1,7 +1,7 @@
 ' Stand-in for the two web hosts that Form1 reads, the rating database and the photo server, which
 ' these machines can't reach: an HTTP proxy on 127.0.0.1, at the port given on the command line. It
 ' builds the result page, the record card and the photo from Spieler.txt when they are asked for,
-' in the markup that Form1.Search and Form1.ListView1_Click cut apart, ASCII only.
+' in the markup that Form1.Search and Form1.ListView1_Click cut apart, as UTF-8.
 Public Module DwzServer
     Dim Spieler As New List(Of String())
     Dim Turniere As New List(Of String())
@@ -64,11 +64,9 @@ Public Module DwzServer
         Return Nothing
     End Function
 
-    ' The client decodes pages as UTF-7, so only ASCII is sent, and the other characters of the data
-    ' as the entities that Form1 decodes.
+    ' Half points and the umlauts of club names are sent as the entities that Form1 decodes.
     Function Html(Page As String) As Byte()
-        Page = Page.Replace("ä", "&auml;").Replace("ö", "&ouml;").Replace("ü", "&uuml;").Replace("½", "&frac12;")
-        Return Text.Encoding.ASCII.GetBytes(Page)
+        Return Text.Encoding.UTF8.GetBytes(Page.Replace("½", "&frac12;"))
     End Function
 
     Function Zelle(Attribute As String, Value As String) As String
@@ -76,6 +74,7 @@ Public Module DwzServer
     End Function
 
     Function Verein(Name As String, ZPS As String) As String
+        Name = Name.Replace("ä", "&auml;").Replace("ö", "&ouml;").Replace("ü", "&uuml;")
         Return "<a href=""verein.html?zps=" & ZPS.Split("-"c)(0) & """>" & Name & "</a>"
     End Function
 
@@ -101,16 +100,21 @@ Public Module DwzServer
     End Function
 
     ' Personal data in rows of three caption and value pairs; a second club adds a row after the
-    ' first. Then the tournaments, one row each.
+    ' first, and a player without a FIDE-ID has no international rows, only the DWZ. Then the
+    ' tournaments, one row each.
     Function Kartei(s As String()) As String
         Dim Paare As New List(Of String) From {Paar("Name", s(2)), Paar("Geschlecht", s(3)), Paar("Geburtsjahr", s(4)),
             Paar("Verein", Verein(s(13), s(14))), Paar("ZPS", s(14)), Paar("Status", s(5))}
         If s.Length > 15 Then Paare.AddRange({Paar("Verein", Verein(s(15), s(16))), Paar("ZPS", s(16)), Paar("Status", s(5))})
-        Paare.AddRange({Paar("ELO", s(8)), Paar("Partien", s(9)), Paar("Titel", s(10)), Paar("DWZ", s(7)),
-            Paar("FIDE-ID", "<a href=""http://ratings.fide.com/card.php?code=" & s(11) & """>" & s(11) & "</a>"), Paar("Land", s(12))})
+        If s(11) = "" Then
+            Paare.Add(Paar("DWZ", s(7)))
+        Else
+            Paare.AddRange({Paar("ELO", s(8)), Paar("Partien", s(9)), Paar("Titel", s(10)), Paar("DWZ", s(7)),
+                Paar("FIDE-ID", "<a href=""http://ratings.fide.com/card.php?code=" & s(11) & """>" & s(11) & "</a>"), Paar("Land", s(12))})
+        End If
         Dim Page = "<html><body>" & vbCrLf & "<p>Stand: letzte Auswertung " & s(6) & "</p>" & vbCrLf & "<table>" & vbCrLf
         For i = 0 To Paare.Count - 1 Step 3
-            Page &= "      <tr>" & vbCrLf & Paare(i) & Paare(i + 1) & Paare(i + 2) & vbCrLf & "      </tr>" & vbCrLf
+            Page &= "      <tr>" & vbCrLf & String.Concat(Paare.Skip(i).Take(3)) & vbCrLf & "      </tr>" & vbCrLf
         Next
         Page &= "</table>" & vbCrLf & "<table>" & vbCrLf & "<tr><th>Nr.</th><th>Code</th><th>Turnier</th><th>Punkte</th><th>Partien</th><th>We</th><th>Gegner</th><th>Leistung</th><th>DWZ</th>" & vbCrLf
         Const Mitte = " align=""center"""
