@@ -266,7 +266,7 @@ Public Class Form1
         Dim Liste() As Object
         Dim Eintrag As Object
         Dim Teile(), Teile2(), Teile3(), Teile3a(), Teile4(), Teile11(), Teile13() As Object
-        Dim i, z, ii, iii, iv As Integer
+        Dim i, z, ii As Integer
 
         If ListView1.Items.Count > 0 Then
 
@@ -357,11 +357,9 @@ Public Class Form1
 
                                 'ELO, Partien, Titel, ID, Land
 
-                                iv = 31
-
                                 ' Fewer than 31 parts means the rating fields after the second
                                 ' club are absent, so dashes are shown.
-                                If iv > Teile.Length Then
+                                If Teile.Length < 31 Then
                                     My.Forms.Karteikarte.lblELO.Text = "-"
                                     My.Forms.Karteikarte.lblPartien.Text = "-"
                                     My.Forms.Karteikarte.lblTitel.Text = "-"
@@ -419,9 +417,7 @@ Public Class Form1
 
                                 My.Forms.Karteikarte.TextBox1.Text = Liste(1)
 
-                                iii = 25
-
-                                If iii > Teile.Length Then
+                                If Teile.Length < 25 Then
                                     My.Forms.Karteikarte.lblELO.Text = "-"
                                     My.Forms.Karteikarte.lblPartien.Text = "-"
                                     My.Forms.Karteikarte.lblTitel.Text = "-"
