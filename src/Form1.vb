@@ -338,7 +338,7 @@ Public Class Form1
                                 Teile11(1) = Replace(Teile11(1), "&uuml;", "ü")
                                 Teile11(1) = Replace(Teile11(1), "&auml;", "ä")
                                 Teile11(1) = Teile11(1).ToString.TrimEnd
-                                My.Forms.Karteikarte.lblVereine.Text = Teile2(1).ToString & Chr(13) & Chr(10) & Teile11(1).ToString
+                                My.Forms.Karteikarte.lblVereine.Text = Teile2(1).ToString & vbCrLf & Teile11(1).ToString
 
                                 Teile(10) = Replace(Teile(10), "<b>", "")
                                 Teile(10) = Replace(Teile(10), "</b></td>", "")
@@ -642,9 +642,8 @@ Public Class Form1
 #Region "Eingabeüberprüfung"
 
     Private Sub txtKeyword_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtKeyword.KeyPress
-        Dim KeyAscii As Integer = Asc(e.KeyChar)
-        ' 13 is the Enter key, which starts the same search as the button unless one still runs.
-        If KeyAscii = 13 AndAlso (Thread Is Nothing OrElse Not Thread.IsAlive) Then
+        ' Enter starts the same search as the button unless one still runs.
+        If e.KeyChar = ControlChars.Cr AndAlso (Thread Is Nothing OrElse Not Thread.IsAlive) Then
 
             Thread = New System.Threading.Thread(AddressOf Search)
             Thread.Name = "SearchThread"
