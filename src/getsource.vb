@@ -26,10 +26,8 @@ Module getsource
             ' Timeout is in milliseconds, so GetResponse throws after twenty seconds.
             webReq.Timeout = 20000
             Using webresp As WebResponse = webReq.GetResponse()
-                Using sr As New StreamReader(webresp.GetResponseStream, System.Text.Encoding.UTF8)
-                    Dim TextPage As String = sr.ReadToEnd()
-                    sr.Close()
-                    Return TextPage
+                Using sr As New StreamReader(webresp.GetResponseStream, Encoding.UTF8)
+                    Return sr.ReadToEnd()
                 End Using
             End Using
         Catch ex As Exception
