@@ -56,7 +56,7 @@ Public Class Form1
         Dim s_Name As Collection
         Dim s_Geschlecht As Collection
         Dim s_Letzt As Collection
-        Dim s_Verein As Collection
+        Dim Zeilen As Collection
         Dim s_VereinLinks As Collection
 
         Dim i As Integer
@@ -75,7 +75,7 @@ Public Class Form1
         s_Letzt = New Collection
         s_VereinLinks = New Collection
         Items = New Collection
-        s_Verein = New Collection
+        Zeilen = New Collection
 
         s_Neu.Clear()
         s_Link.Clear()
@@ -130,20 +130,20 @@ Public Class Form1
                     ' Each cell opening becomes "@", so splitting a row puts cell n of the table
                     ' at part n. Part 0 is the text before the first cell.
                     Eintrag = Replace(Eintrag, "  <td class=" & Chr(34) & "dwz_tabzeile" & Chr(34), "@")
-                    s_Verein.Add(Eintrag,)
+                    Zeilen.Add(Eintrag,)
                 Next
 
                 ' Count is zero only when the result slice had no non-empty row segment.
-                If s_Verein.Count = 0 Then
+                If Zeilen.Count = 0 Then
                     MsgBox("Spieler nicht gefunden")
                 Else
 
                     ' Collection indexes start at 1, so this drops the leading segment, the text
                     ' before the first row boundary, which is not a player row. If only that
                     ' segment is present, the list stays empty and no message appears.
-                    s_Verein.Remove(1)
+                    Zeilen.Remove(1)
 
-                    For Each Eintrag In s_Verein
+                    For Each Eintrag In Zeilen
                         Teile2 = Eintrag.ToString.Split("@")
 
                         ' After this split, part 0 holds the link target of the name cell and part
